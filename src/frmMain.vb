@@ -225,10 +225,10 @@ Public Class frmMain
         Finally
         End Try
         tbxStatSource.Text = myStatFilepath
-        If tbxStatSource.Text <> "" Then
+        If tbxStatSource.Text <> "" Then ReadStatFile()
+        If tbxStatSource.Text <> "" And IsNothing(dtStatFile) = False Then
             tbxStatSource.BackColor = Color.LightGreen
             cbxAddTestToStatistics.Enabled = True
-            frmMain_Shown("", e)
         Else
             cbxAddTestToStatistics.Checked = False
             cbxAddTestToStatistics.Enabled = False

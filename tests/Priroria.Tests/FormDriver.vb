@@ -96,4 +96,13 @@ Module FormDriver
     Function PrivateField(myForm As Form, name As String) As Object
         Return myForm.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(myForm)
     End Function
+    ''' <summary>
+    ''' Types a line into the answer box and presses Enter: the box sees the key first, then ends
+    ''' the line as a multiline TextBox does under Mono, with LF alone.
+    ''' </summary>
+    Sub TypeAnswer(myForm As Priroria.frmMain, text As String)
+        myForm.tbxAnswer.AppendText(text)
+        CallPrivate(myForm, "tbxAnswer_KeyPress", myForm.tbxAnswer, New KeyPressEventArgs(ChrW(13)))
+        If Not myForm.tbxAnswer.ReadOnly Then myForm.tbxAnswer.AppendText(vbLf)
+    End Sub
 End Module
