@@ -923,14 +923,15 @@ Public Class frmMain
                             ' Draws a value from Ceiling(Rnd * (last sheet row -
                             ' myStartAtRowCounter)) + 1, then adds myStartAtRowCounter. For
                             ' example, last row 500 and counter 40 give 41..501 (41 only when Rnd
-                            ' returns 0). The value is matched against OrgSheetRowNumber, and the
-                            ' draw repeats when that row was removed.
+                            ' returns 0). The value is matched against OrgSheetRowNumber and becomes
+                            ' that row's index + 1, since the call below subtracts 1. The draw
+                            ' repeats when that row was removed.
                             myTestRandomNumber = CInt(Math.Ceiling(Rnd() * (Val(dtWords.Rows(dtWords.Rows.Count - 1).Item("OrgSheetRowNumber")) - myStartAtRowCounter))) + 1
                             myTestRandomNumber += myStartAtRowCounter
                             myFoundOrgSheetRowNumber = False
                             For i As Integer = 0 To dtWords.Rows.Count - 1
                                 If CInt(dtWords.Rows(i).Item("OrgSheetRowNumber")) = myTestRandomNumber Then
-                                    myTestRandomNumber = i
+                                    myTestRandomNumber = i + 1
                                     myFoundOrgSheetRowNumber = True
                                     Exit For
                                 End If
@@ -1169,7 +1170,7 @@ Public Class frmMain
         Dim myTestAnswerQString As String = ""
         If (Asc(e.KeyChar) = Keys.Enter Or Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 13) And dtWords.Columns.Count > 0 Then
             tbxAnswer.Text = ""
-            For Each myItem In tbxQuestion.Text.Split(Chr(13))
+            For Each myItem In tbxQuestion.Text.Split(Chr(10))
                 myItem = Replace(Replace(myItem, Chr(13), ""), Chr(10), "")
 
                 If Trim(myItem) <> "" Then
@@ -1216,7 +1217,7 @@ Public Class frmMain
         Dim myHintsCounter As Integer = 0
         If (Asc(e.KeyChar) = Keys.Enter Or Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 13) And myTestCounter > 0 And tbxAnswer.ReadOnly = False Then
 
-            myStringParts = tbxAnswer.Text.Split(Chr(13))
+            myStringParts = tbxAnswer.Text.Split(Chr(10))
 
             For Each myStringPart In myStringParts
                 myStringPart = Replace(Replace(myStringPart, Chr(13), ""), Chr(10), "")
@@ -1375,7 +1376,7 @@ Public Class frmMain
         ' Trim strips only spaces, so this clears text that is exactly one line break. That
         ' happens when NextQuestion empties the box inside the Enter KeyPress and the multiline
         ' box then inserts the Enter's newline.
-        If Trim(tbxAnswer.Text) = vbCrLf Then tbxAnswer.Text = ""
+        If Trim(tbxAnswer.Text) = vbCrLf Or Trim(tbxAnswer.Text) = vbLf Then tbxAnswer.Text = ""
     End Sub
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick

@@ -84,6 +84,15 @@ Module FormDriver
     End Function
 
     ''' <summary>
+    ''' Opens the main form and chooses a copy of data/Similar.ods as its language file.
+    ''' </summary>
+    Function OpenMainFormWithSimilar() As Priroria.frmMain
+        Dim myForm As Priroria.frmMain = OpenMainForm()
+        Answering(Sub() myForm.btnChooseFile.PerformClick(), CopyOfData("Similar.ods"))
+        Return myForm
+    End Function
+
+    ''' <summary>
     ''' Calls a Private method of the form, such as an event handler with its sender and arguments.
     ''' </summary>
     Sub CallPrivate(myForm As Form, name As String, ParamArray arguments As Object())
@@ -96,13 +105,14 @@ Module FormDriver
     Function PrivateField(myForm As Form, name As String) As Object
         Return myForm.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(myForm)
     End Function
+
     ''' <summary>
-    ''' Types a line into the answer box and presses Enter: the box sees the key first, then ends
-    ''' the line as a multiline TextBox does under Mono, with LF alone.
+    ''' Types a line into the question or answer box and presses Enter: the box sees the key first,
+    ''' then ends the line as a multiline TextBox does under Mono, with LF alone.
     ''' </summary>
-    Sub TypeAnswer(myForm As Priroria.frmMain, text As String)
-        myForm.tbxAnswer.AppendText(text)
-        CallPrivate(myForm, "tbxAnswer_KeyPress", myForm.tbxAnswer, New KeyPressEventArgs(ChrW(13)))
-        If Not myForm.tbxAnswer.ReadOnly Then myForm.tbxAnswer.AppendText(vbLf)
+    Sub TypeLine(myForm As Priroria.frmMain, myBox As TextBox, text As String)
+        myBox.AppendText(text)
+        CallPrivate(myForm, myBox.Name & "_KeyPress", myBox, New KeyPressEventArgs(ChrW(13)))
+        If Not myBox.ReadOnly Then myBox.AppendText(vbLf)
     End Sub
 End Module

@@ -41,10 +41,10 @@ Public Class StatisticsTests
 
         Dim myMessages As List(Of String) = Answering(Sub()
                                                           myForm.btnStartNewTest.PerformClick()
-                                                          TypeAnswer(myForm, PrivateField(myForm, "myItemA"))
-                                                          TypeAnswer(myForm, "wrong")
-                                                          TypeAnswer(myForm, "wrong")
-                                                          TypeAnswer(myForm, "wrong")
+                                                          TypeLine(myForm, myForm.tbxAnswer, PrivateField(myForm, "myItemA"))
+                                                          TypeLine(myForm, myForm.tbxAnswer, "wrong")
+                                                          TypeLine(myForm, myForm.tbxAnswer, "wrong")
+                                                          TypeLine(myForm, myForm.tbxAnswer, "wrong")
                                                       End Sub)
 
         Assert.Equal({"Test ready!" & vbLf & vbLf & "Statistics saved."}, myMessages)
