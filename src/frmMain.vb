@@ -152,9 +152,11 @@ Public Class frmMain
             For i As Integer = 0 To myDGV.Columns.Count - 1
                 If myDGV.Columns(i).Visible Then
                     ' calculate the column width based on the header contents
-                    myHeaderPreferredWidth = myDGV.Columns(i).GetPreferredWidth(DataGridViewAutoSizeColumnMode.ColumnHeader, True)
+                    myDGV.AutoResizeColumn(i, DataGridViewAutoSizeColumnMode.ColumnHeader)
+                    myHeaderPreferredWidth = myDGV.Columns(i).Width
                     ' calculate the column width based on the data in cells, excluding the header
-                    myDataPreferredWidth = myDGV.Columns(i).GetPreferredWidth(DataGridViewAutoSizeColumnMode.AllCellsExceptHeader, True)
+                    myDGV.AutoResizeColumn(i, DataGridViewAutoSizeColumnMode.AllCellsExceptHeader)
+                    myDataPreferredWidth = myDGV.Columns(i).Width
 
                     ' take the higher of the 2 values
                     If myHeaderPreferredWidth > myDataPreferredWidth Then

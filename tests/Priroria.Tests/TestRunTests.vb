@@ -128,4 +128,14 @@ Public Class TestRunTests
         Assert.Equal(13, myQuestions.Distinct.Count)
         myForm.Close()
     End Sub
+
+    <Fact>
+    Public Sub TheResultGridIsAsWideAsTheQuestion()
+        Dim myForm As Priroria.frmMain = OpenMainFormWithSimilar()
+
+        myForm.btnStartNewTest.PerformClick()
+
+        Assert.InRange(myForm.dgvTabellen.Columns("Question").Width, TextRenderer.MeasureText(myForm.tbxQuestion.Text, myForm.dgvTabellen.Font).Width, Integer.MaxValue)
+        myForm.Close()
+    End Sub
 End Class
