@@ -17,8 +17,7 @@ Public Class StatisticsTests
 
     <Fact>
     Public Sub ChoosingAStatisticsFileListsItsTests()
-        Dim myForm As Priroria.frmMain = OpenMainForm()
-        Answering(Sub() myForm.btnChooseFile.PerformClick(), CopyOfData("Similar.ods"))
+        Dim myForm As Priroria.frmMain = OpenMainFormWithSimilar()
 
         Dim myMessages As List(Of String) = Answering(Sub() myForm.btnChooseStatFile.PerformClick(), StatisticsFileWithTwoTests())
 
@@ -32,8 +31,7 @@ Public Class StatisticsTests
     <Fact>
     Public Sub AFinishedTestIsWrittenToTheStatisticsFile()
         Dim myStatFile As String = StatisticsFileWithTwoTests()
-        Dim myForm As Priroria.frmMain = OpenMainForm()
-        Answering(Sub() myForm.btnChooseFile.PerformClick(), CopyOfData("Similar.ods"))
+        Dim myForm As Priroria.frmMain = OpenMainFormWithSimilar()
         Answering(Sub() myForm.btnChooseStatFile.PerformClick(), myStatFile)
         myForm.cbxAddTestToStatistics.Checked = True
         myForm.tbxYourName.Text = "carl dahl"
@@ -60,8 +58,7 @@ Public Class StatisticsTests
     Public Sub AStatisticsFileThatCannotBeReadSwitchesStatisticsOff()
         Dim myFile As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".ods")
         File.WriteAllText(myFile, "not a spreadsheet")
-        Dim myForm As Priroria.frmMain = OpenMainForm()
-        Answering(Sub() myForm.btnChooseFile.PerformClick(), CopyOfData("Similar.ods"))
+        Dim myForm As Priroria.frmMain = OpenMainFormWithSimilar()
 
         Dim myMessages As List(Of String) = Answering(Sub() myForm.btnChooseStatFile.PerformClick(), myFile)
 
