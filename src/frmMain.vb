@@ -1027,9 +1027,9 @@ Public Class frmMain
             myItemQ = Trim(dtWords.Rows(myDataTableRowIndex).Item(DirectCast(ddlQuestionLanguage.SelectedItem, KeyValuePair(Of String, String)).Value))
             ' Remembers the word's type so UpdateTestProgress can label the languages with that
             ' type's name.
-            myTestCurrentWordFilterType = Trim(dtWords.Rows(myDataTableRowIndex).Item("type"))
+            myTestCurrentWordFilterType = Trim(dtWords.Rows(myDataTableRowIndex).Item("type").ToString)
             If myTestFilterType <> "" Then
-                If Trim(dtWords.Rows(myDataTableRowIndex).Item("Type")).ToLower <> myTestFilterType.ToLower Then myItemQ = ""
+                If Trim(dtWords.Rows(myDataTableRowIndex).Item("Type").ToString).ToLower <> myTestFilterType.ToLower Then myItemQ = ""
             End If
         End If
         If IsDBNull(dtWords.Rows(myDataTableRowIndex).Item(DirectCast(ddlAnswerLanguage.SelectedItem, KeyValuePair(Of String, String)).Value)) Then
