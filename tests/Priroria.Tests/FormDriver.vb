@@ -21,20 +21,19 @@ Module FormDriver
     ''' <summary>
     ''' Sets the saved settings, then opens the main form as a start does.
     ''' </summary>
-    Function OpenMainForm(Optional languageFile As String = "", Optional statFile As String = "", Optional messages As List(Of String) = Nothing) As Priroria.frmMain
+    Function OpenMainForm() As Priroria.frmMain
         With Global.Priroria.My.MySettings.Default
-            .FilePath = languageFile
-            .StatFilePath = statFile
+            .FilePath = ""
+            .StatFilePath = ""
             .YourName = ""
             .QuestionLanguage = "ENGLISH"
             .AnswerLanguage = "SWEDISH"
         End With
         Dim myForm As New Priroria.frmMain
-        Dim myMessages As List(Of String) = Answering(Sub()
-                                                          myForm.Show()
-                                                          Application.DoEvents()
-                                                      End Sub)
-        If messages IsNot Nothing Then messages.AddRange(myMessages)
+        Answering(Sub()
+                      myForm.Show()
+                      Application.DoEvents()
+                  End Sub)
         Return myForm
     End Function
 
