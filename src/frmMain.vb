@@ -867,7 +867,7 @@ Public Class frmMain
         If myTestCounter < 2 Then btnPreviousQuestion.Enabled = False
         btnNextQuestion.Enabled = True
         UpdateTestProgress()
-        UpdataTestResultDGV()
+        UpdateTestResultDGV()
         dgvTabellen_EnAnnanRadValdes()
     End Sub
 
@@ -1001,7 +1001,7 @@ Public Class frmMain
             dtTestResult.Rows.Add(myNewRow)
         End If
 
-        UpdataTestResultDGV()
+        UpdateTestResultDGV()
         UpdateTestProgress()
         tbxAnswer.Text = ""
         tbxAnswer.Focus()
@@ -1087,7 +1087,7 @@ Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdataTestResultDGV()
+    Private Sub UpdateTestResultDGV()
 
         GLOBAL_Codefactor_AutoResize_DGV(dgvTabellen)
 
@@ -1102,7 +1102,7 @@ Public Class frmMain
         If e.RowIndex >= 0 Then dgvTabellen_EnAnnanRadValdes()
     End Sub
 
-    Private Sub dgvUppdrag_KeyUp(sender As Object, e As KeyEventArgs) Handles dgvTabellen.KeyUp
+    Private Sub dgvTabellen_KeyUp(sender As Object, e As KeyEventArgs) Handles dgvTabellen.KeyUp
         If e.KeyCode = Keys.Down Or e.KeyCode = Keys.Up Then dgvTabellen_EnAnnanRadValdes()
     End Sub
 
@@ -1370,7 +1370,7 @@ Public Class frmMain
         End If
     End Sub
 
-    Private Sub Hejsan(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
+    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
         GLOBAL_Codefactor_AutoResize_DGV(dgvStatListOfTests)
     End Sub
 
@@ -1389,7 +1389,7 @@ Public Class frmMain
         If myTimespan.Hours > 0 Then lblTestDuration.Text = "Duration: Way too long" Else lblTestDuration.Text = "Duration: " & myTimespan.Minutes.ToString & " min " & Strings.Right("00" & myTimespan.Seconds.ToString, 2) & " sec"
     End Sub
 
-    Private Sub cbxAttTestToStatistics_CheckedChanged(sender As Object, e As EventArgs) Handles cbxAddTestToStatistics.CheckedChanged
+    Private Sub cbxAddTestToStatistics_CheckedChanged(sender As Object, e As EventArgs) Handles cbxAddTestToStatistics.CheckedChanged
         tbxYourName.Enabled = cbxAddTestToStatistics.Checked
     End Sub
 
