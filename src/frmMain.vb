@@ -1172,8 +1172,8 @@ Public Class frmMain
         Dim myTestAnswerQString As String = ""
         If (Asc(e.KeyChar) = Keys.Enter Or Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 13) And dtWords.Columns.Count > 0 Then
             tbxAnswer.Text = ""
-            For Each myItem In tbxQuestion.Text.Split(Chr(10))
-                myItem = Replace(Replace(myItem, Chr(13), ""), Chr(10), "")
+            For Each myItem In tbxQuestion.Text.Split(ControlChars.Lf)
+                myItem = Replace(Replace(myItem, vbCr, ""), vbLf, "")
 
                 If Trim(myItem) <> "" Then
 
@@ -1219,10 +1219,10 @@ Public Class frmMain
         Dim myHintsCounter As Integer = 0
         If (Asc(e.KeyChar) = Keys.Enter Or Asc(e.KeyChar) = Keys.Return Or Asc(e.KeyChar) = 13) And myTestCounter > 0 And tbxAnswer.ReadOnly = False Then
 
-            myStringParts = tbxAnswer.Text.Split(Chr(10))
+            myStringParts = tbxAnswer.Text.Split(ControlChars.Lf)
 
             For Each myStringPart In myStringParts
-                myStringPart = Replace(Replace(myStringPart, Chr(13), ""), Chr(10), "")
+                myStringPart = Replace(Replace(myStringPart, vbCr, ""), vbLf, "")
                 If Trim(myStringPart) <> "" Then
                     myTestQString = CultureInfo.CurrentCulture.TextInfo.ToTitleCase(Trim(myStringPart.ToLower))
                 End If
