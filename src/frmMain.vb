@@ -242,7 +242,6 @@ Public Class frmMain
     ''' </summary>
     Private Sub ReadStatFile()
         Dim our_read_class As OdsReadWrite.OdsReaderWriter = New OdsReadWrite.OdsReaderWriter
-        dtStatFile = New DataTable
         Try
             dtStatFile = our_read_class.ReadOdsFile(myStatFilepath, 13).Tables(0)
         Catch ex As Exception
@@ -263,7 +262,6 @@ Public Class frmMain
         Dim i As Integer = 0
         Dim j As Integer
 
-        dtStatListOfTests = New DataTable
         bsStatListOfTests = New BindingSource
         dtStatListOfTests = dtStatFile.Copy
 
