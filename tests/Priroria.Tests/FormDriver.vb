@@ -111,7 +111,7 @@ Module FormDriver
     ''' </summary>
     Sub TypeLine(myForm As Priroria.frmMain, myBox As TextBox, text As String)
         myBox.AppendText(text)
-        CallPrivate(myForm, myBox.Name & "_KeyPress", myBox, New KeyPressEventArgs(ChrW(13)))
+        CallPrivate(myForm, myBox.Name & "_KeyPress", myBox, New KeyPressEventArgs(ControlChars.Cr))
         If Not myBox.ReadOnly Then myBox.AppendText(vbLf)
     End Sub
 End Module

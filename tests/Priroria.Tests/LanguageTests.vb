@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 6 and 7: translating a word list, and swapping the question and answer languages.
+''' Translating a word list, and swapping the question and answer languages.
 ''' </summary>
 Public Class LanguageTests
 

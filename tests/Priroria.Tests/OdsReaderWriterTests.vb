@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 2, loading a language file, and the rules of the .ods reader and writer under it.
+''' Loading a language file, and the rules of the .ods reader and writer under it.
 ''' </summary>
 Public Class OdsReaderWriterTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 1, 8 and 9: the start, the About dialog, and the settings kept over a restart.
+''' The start, the About dialog, and the settings kept over a restart.
 ''' </summary>
 Public Class StartTests
 

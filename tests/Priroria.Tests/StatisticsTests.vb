@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 3 and 5: the statistics file is read when it is chosen, and a finished test is added to it.
+''' The statistics file is read when it is chosen, and a finished test is added to it.
 ''' </summary>
 Public Class StatisticsTests
 

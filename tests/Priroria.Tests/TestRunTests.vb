@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 4: a test run on data/Similar.ods, English to Swedish, with its options and start checks.
+''' A test run on data/Similar.ods, English to Swedish, with its options and start checks.
 ''' </summary>
 Public Class TestRunTests
 
